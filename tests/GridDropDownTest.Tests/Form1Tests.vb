@@ -1,0 +1,49 @@
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>Form1 as the program starts it, on the display that xvfb-run gives.</summary>
+Public Class Form1Tests
+    Implements IDisposable
+
+    Private ReadOnly form As New Form1
+    Private ReadOnly grid As UltraGrid
+    Private ReadOnly shade As Color = ControlPaint.Light(ControlPaint.LightLight(Color.Gainsboro))
+
+    Public Sub New()
+        form.Show()
+        Application.DoEvents()
+        grid = form.Controls("ImportList")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+    End Sub
+
+    Private Function AddBatch(ByVal id As Integer, ByVal errorSummary As String, ByVal running As Integer) As UltraGridRow
+        Dim source As BindingSource = grid.DataSource
+        DirectCast(source.DataSource, DataSet).Tables("Imports").Rows.Add(id, Now, "\december\week2.xml", 1, 0, 1, 1, errorSummary, "", running)
+        Return grid.Rows.Single(Function(r) r.Cells("Id").Value = id)
+    End Function
+
+    <Fact>
+    Public Sub LoadListsTheBatchesNewestFirstInTheDesignedLayout()
+        Assert.Equal("Form1", form.Text)
+        Assert.Equal(New Size(847, 162), grid.Size)
+        Dim headers = grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText)
+        Assert.Equal({"Id", "Date", "Filename", "Success", "Errors", "Processed", "Total Folders", "Error Summary", "Status"}, headers)
+        Assert.Equal({469, 454}, grid.Rows.Select(Function(r) CInt(r.Cells("Id").Value)))
+        For Each row In grid.Rows
+            Assert.Equal(shade, row.InheritedStyle.BackColor)
+            Assert.Equal(CDate(row.Cells("ImportDate").Value).ToString("M/dd/yyyy hh:mm tt"), row.Cells("ImportDate").FormattedValue)
+            Assert.Same(form.Controls("UltraTextEditor1"), row.Cells("ErrorSummary").EditorControl)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RunningBatchWithoutErrorsKeepsThePlainRowAndEditor()
+        Dim row = AddBatch(500, "", 1)
+        Assert.Same(row, grid.Rows(0))
+        Assert.NotEqual(shade, row.InheritedStyle.BackColor)
+        Assert.Null(row.Cells("ErrorSummary").EditorControl)
+    End Sub
+
+End Class
