@@ -24,6 +24,25 @@ Public Class Form1Tests
         Return grid.Rows.Single(Function(r) r.Cells("Id").Value = id)
     End Function
 
+    ''' <summary>Moves the real pointer to the middle of a rectangle of the grid and lets the form handle what follows.</summary>
+    Private Sub PointAt(ByVal rect As Rectangle)
+        Dim point As Point = grid.PointToScreen(New Point(rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2))
+        Process.Start("xdotool", $"mousemove {point.X} {point.Y}").WaitForExit()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Next
+    End Sub
+
+    Private Function CellRect(ByVal key As String, ByVal row As Integer) As Rectangle
+        Return grid.GetCellDisplayRectangle(grid.Columns(key).Index, row, False)
+    End Function
+
+    ''' <summary>The tooltip's text, a string for each line.</summary>
+    Private Function ToolTipLines() As IEnumerable(Of String)
+        Return form.OwnedForms.Single().Controls.Cast(Of Control).GroupBy(Function(c) c.Top, Function(c) c.Text).Select(Function(line) String.Concat(line))
+    End Function
+
     <Fact>
     Public Sub LoadListsTheBatchesNewestFirstInTheDesignedLayout()
         Assert.Equal("Form1", form.Text)
@@ -44,6 +63,30 @@ Public Class Form1Tests
         Assert.Same(row, grid.Rows(0))
         Assert.NotEqual(shade, row.InheritedStyle.BackColor)
         Assert.Null(row.Cells("ErrorSummary").EditorControl)
+    End Sub
+
+    <Fact>
+    Public Sub PointingAtAnErrorSummaryShowsEachPartOnALine()
+        PointAt(CellRect("ErrorSummary", 0))
+        Assert.Equal("Showing", form.Text)
+        Assert.Equal({"File not found", " missing node"}, ToolTipLines())
+        PointAt(CellRect("Filename", 0))
+        Assert.Equal("Hiding", form.Text)
+        Assert.Empty(form.OwnedForms)
+        PointAt(CellRect("ErrorSummary", 1))
+        Assert.Equal({"truncation error", " File not found"}, ToolTipLines())
+        PointAt(New Rectangle(0, grid.Height + 50, 0, 0))
+        Assert.Equal("Hiding", form.Text)
+        Assert.Empty(form.OwnedForms)
+    End Sub
+
+    <Fact>
+    Public Sub ReportHintShowsInBlue()
+        AddBatch(500, "missing node...View report for more detail", 0)
+        PointAt(CellRect("ErrorSummary", 0))
+        Assert.Equal({"missing node...View report for more detail"}, ToolTipLines())
+        Dim hint = form.OwnedForms.Single().Controls.Cast(Of Control).Single(Function(c) c.Text = "...View report for more detail")
+        Assert.Equal(Color.Blue.ToArgb(), hint.ForeColor.ToArgb())
     End Sub
 
 End Class
