@@ -88,6 +88,7 @@ Partial Class Form1
         Me.UltraTextEditor1.Size = New System.Drawing.Size(100, 21)
         Me.UltraTextEditor1.TabIndex = 26
         Me.UltraTextEditor1.Text = "UltraTextEditor1"
+        Me.UltraTextEditor1.ButtonsRight.Add(Me.ErrorSummaryButton)
         '
         'ImportList
         '

@@ -10,7 +10,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ImportList_ClickCellButton(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs)
+    Private Sub ImportList_ClickCellButton(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles ImportList.ClickCellButton
         MessageBox.Show("aa")
     End Sub
 

@@ -24,10 +24,10 @@ Public Class Form1Tests
         Return grid.Rows.Single(Function(r) r.Cells("Id").Value = id)
     End Function
 
-    ''' <summary>Moves the real pointer to the middle of a rectangle of the grid and lets the form handle what follows.</summary>
-    Private Sub PointAt(ByVal rect As Rectangle)
+    ''' <summary>Moves the real pointer to the middle of a rectangle of the grid, clicks if asked, and lets the form handle what follows.</summary>
+    Private Sub PointAt(ByVal rect As Rectangle, Optional ByVal click As String = "")
         Dim point As Point = grid.PointToScreen(New Point(rect.X + rect.Width \ 2, rect.Y + rect.Height \ 2))
-        Process.Start("xdotool", $"mousemove {point.X} {point.Y}").WaitForExit()
+        Process.Start("xdotool", $"mousemove {point.X} {point.Y} {click}").WaitForExit()
         For i As Integer = 1 To 20
             Application.DoEvents()
             Threading.Thread.Sleep(10)
@@ -41,6 +41,29 @@ Public Class Form1Tests
     ''' <summary>The tooltip's text, a string for each line.</summary>
     Private Function ToolTipLines() As IEnumerable(Of String)
         Return form.OwnedForms.Single().Controls.Cast(Of Control).GroupBy(Function(c) c.Top, Function(c) c.Text).Select(Function(line) String.Concat(line))
+    End Function
+
+    ''' <summary>Clicks a rectangle of the grid, and returns the text of the message box that opens, closing it, or Nothing.</summary>
+    Private Function MessageOnClick(ByVal rect As Rectangle) As String
+        Dim message As String = Nothing
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                    If box Is Nothing Then Return
+                    ' Mono's message box draws its text itself, from this field.
+                    message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)
+                    box.Close()
+                End Sub
+            timer.Start()
+            PointAt(rect, "click 1")
+        End Using
+        Return message
+    End Function
+
+    Private Function ErrorSummaryButton(ByVal row As Integer) As Rectangle
+        Dim cell As Rectangle = CellRect("ErrorSummary", row)
+        Return New Rectangle(cell.Right - 10, cell.Y, 4, cell.Height)
     End Function
 
     <Fact>
@@ -87,6 +110,15 @@ Public Class Form1Tests
         Assert.Equal({"missing node...View report for more detail"}, ToolTipLines())
         Dim hint = form.OwnedForms.Single().Controls.Cast(Of Control).Single(Function(c) c.Text = "...View report for more detail")
         Assert.Equal(Color.Blue.ToArgb(), hint.ForeColor.ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub ErrorSummaryButtonRaisesTheEditorsClickOrElseTheGridsOwn()
+        Assert.Equal("'", MessageOnClick(ErrorSummaryButton(1)))
+        AddBatch(500, "", 0)
+        Assert.Equal("aa", MessageOnClick(ErrorSummaryButton(0)))
+        Assert.Null(MessageOnClick(CellRect("Filename", 2)))
+        Assert.Same(grid.Rows(2), grid.ActiveRow)
     End Sub
 
 End Class
