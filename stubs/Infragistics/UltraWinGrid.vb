@@ -76,13 +76,11 @@ Namespace Global.Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class UltraGridBand
-        Public ReadOnly Key As String
         Public ReadOnly Columns As New ArrayList
         Public ReadOnly Header As New HeaderBase
         Public ReadOnly Override As New UltraGridOverride
 
         Public Sub New(ByVal key As String, ByVal parentIndex As Integer)
-            Me.Key = key
         End Sub
     End Class
 
