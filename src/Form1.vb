@@ -22,9 +22,9 @@ Public Class Form1
     End Sub
 
     Private Sub ImportList_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles ImportList.InitializeRow
-        ' Only a Running value of 1 counts here, so rows where Running is DBNull or any other
-        ' number are shaded; both sample rows have 0.
-        Dim importFinished As Boolean = (e.Row.Cells("Running").Value IsNot DBNull.Value AndAlso e.Row.Cells("Running").Value = 1)
+        ' Only a Running value of 1 means still running, so rows where Running is DBNull or any
+        ' other number count as finished and are not shaded; both sample rows have 0.
+        Dim importFinished As Boolean = Not (e.Row.Cells("Running").Value IsNot DBNull.Value AndAlso e.Row.Cells("Running").Value = 1)
 
         ' shade background of rows if import is not finished
         If importFinished Then

@@ -74,17 +74,17 @@ Public Class Form1Tests
         Assert.Equal({"Id", "Date", "Filename", "Success", "Errors", "Processed", "Total Folders", "Error Summary", "Status"}, headers)
         Assert.Equal({469, 454}, grid.Rows.Select(Function(r) CInt(r.Cells("Id").Value)))
         For Each row In grid.Rows
-            Assert.Equal(shade, row.InheritedStyle.BackColor)
+            Assert.NotEqual(shade, row.InheritedStyle.BackColor)
             Assert.Equal(CDate(row.Cells("ImportDate").Value).ToString("M/dd/yyyy hh:mm tt"), row.Cells("ImportDate").FormattedValue)
             Assert.Same(form.Controls("UltraTextEditor1"), row.Cells("ErrorSummary").EditorControl)
         Next
     End Sub
 
     <Fact>
-    Public Sub RunningBatchWithoutErrorsKeepsThePlainRowAndEditor()
+    Public Sub RunningBatchWithoutErrorsIsShadedAndKeepsThePlainEditor()
         Dim row = AddBatch(500, "", 1)
         Assert.Same(row, grid.Rows(0))
-        Assert.NotEqual(shade, row.InheritedStyle.BackColor)
+        Assert.Equal(shade, row.InheritedStyle.BackColor)
         Assert.Null(row.Cells("ErrorSummary").EditorControl)
     End Sub
 
