@@ -6,14 +6,6 @@ Namespace Global.Infragistics.Win.UltraWinEditors
 
     Public Class EditorButtonEventArgs
         Inherits EventArgs
-        Public ReadOnly Button As EditorButton
-        ''' <summary>What the editor is showing, such as the grid cell whose button was clicked.</summary>
-        Public ReadOnly Context As Object
-
-        Public Sub New(ByVal button As EditorButton, ByVal context As Object)
-            Me.Button = button
-            Me.Context = context
-        End Sub
     End Class
 
     Public Class UltraTextEditor

@@ -187,11 +187,6 @@ Namespace Global.Infragistics.Win.UltraWinGrid
 
     Public Class CellEventArgs
         Inherits EventArgs
-        Public ReadOnly Cell As UltraGridCell
-
-        Public Sub New(ByVal cell As UltraGridCell)
-            Me.Cell = cell
-        End Sub
     End Class
 
     Public Class InitializeLayoutEventArgs
@@ -326,9 +321,9 @@ Namespace Global.Infragistics.Win.UltraWinGrid
             Dim index As Integer = buttons.Count - 1 - (cell.Size.Width - 1 - e.X) \ UltraGridCell.ButtonWidth
             If index < 0 Then Return
             If buttons(index) Is Nothing Then
-                RaiseEvent ClickCellButton(Me, New CellEventArgs(cell))
+                RaiseEvent ClickCellButton(Me, New CellEventArgs)
             Else
-                cell.EditorControl.OnEditorButtonClick(New EditorButtonEventArgs(buttons(index), cell))
+                cell.EditorControl.OnEditorButtonClick(New EditorButtonEventArgs)
             End If
         End Sub
 
